@@ -1,1 +1,12 @@
-CREATE TABLE y(a);
+CREATE TABLE Cd_Empresa (CNPJ VARCHAR(18));
+CREATE TABLE Clientes (Codigo INTEGER PRIMARY KEY, Nome VARCHAR(50), Cidade VARCHAR(50));
+CREATE TABLE Vendas (ID INTEGER PRIMARY KEY, Cliente VARCHAR(50), Data DATETIME, Produto VARCHAR(50), Valor DECIMAL(12,2));
+INSERT INTO Cd_Empresa VALUES ('12.345.678/0001-90');
+INSERT INTO Clientes VALUES (1, 'Ana Souza', 'Curitiba');
+INSERT INTO Clientes VALUES (2, 'Bruno Lima', 'Recife');
+INSERT INTO Clientes VALUES (3, 'Carla Dias', 'Curitiba');
+INSERT INTO Vendas VALUES (1, 'Ana Souza', '2026-01-05', 'Caneta', 12.50);
+INSERT INTO Vendas VALUES (2, 'Ana Souza', '2026-02-10', 'Caderno', 30.00);
+INSERT INTO Vendas VALUES (3, 'Bruno Lima', '2026-01-20', 'Caneta', 7.50);
+INSERT INTO Vendas VALUES (4, 'Bruno Lima', '2026-03-15', 'Mochila', 120.00);
+INSERT INTO Vendas VALUES (5, 'Carla Dias', '2026-02-28', 'Caderno', 45.00);
