@@ -315,7 +315,6 @@ Public TOrigem As Long
         dg_relatorio.DataSource = bs
 
         ' ID_Rel stays in the data for lookups but is hidden from the user.
-        dg_relatorio.Columns(0).Width = 0
         dg_relatorio.Columns(0).Visible = False
         dg_relatorio.Columns(1).Width = 230
         dg_relatorio.Columns(2).Width = 473
