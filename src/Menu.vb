@@ -177,7 +177,7 @@ Public TOrigem As Long
 
     End Sub
 
-    Private Sub dg_relatorio_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dg_relatorio_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dg_relatorio.DoubleClick
         Dim AreaFiltro As New Filtro
         ' Cell 0 holds the hidden ID_Rel column, which the filter screen receives as text.
         AreaFiltro.codRel = dg_relatorio.CurrentRow.Cells(0).Value.ToString
