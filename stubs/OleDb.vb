@@ -5,6 +5,17 @@ Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
+    Friend Module Jet
+        ' SQLite's errors reach the program as the OleDbException it catches.
+        Function Traduz(Of T)(ByVal acao As Func(Of T)) As T
+            Try
+                Return acao()
+            Catch ex As SqliteException
+                Throw New OleDbException(ex.Message, ex)
+            End Try
+        End Function
+    End Module
+
     Public Class OleDbException
         Inherits Exception
         Public Sub New(ByVal message As String, ByVal inner As Exception)
@@ -97,23 +108,19 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteNonQuery() As Integer
-            Try
-                Using cmd = ParaSqlite()
-                    Return cmd.ExecuteNonQuery()
-                End Using
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return Traduz(Function()
+                              Using cmd = ParaSqlite()
+                                  Return cmd.ExecuteNonQuery()
+                              End Using
+                          End Function)
         End Function
 
         Public Function ExecuteScalar() As Object
-            Try
-                Using cmd = ParaSqlite()
-                    Return cmd.ExecuteScalar()
-                End Using
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return Traduz(Function()
+                              Using cmd = ParaSqlite()
+                                  Return cmd.ExecuteScalar()
+                              End Using
+                          End Function)
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -131,27 +138,15 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Function Fill(ByVal dataSet As DataSet) As Integer
-            Try
-                Return Sqlite.Fill(dataSet)
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return Traduz(Function() Sqlite.Fill(dataSet))
         End Function
 
         Public Function Fill(ByVal dataTable As DataTable) As Integer
-            Try
-                Return Sqlite.Fill(dataTable)
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return Traduz(Function() Sqlite.Fill(dataTable))
         End Function
 
         Public Function Update(ByVal dataTable As DataTable) As Integer
-            Try
-                Return Sqlite.Update(dataTable)
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return Traduz(Function() Sqlite.Update(dataTable))
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose

@@ -1,0 +1,65 @@
+Public Class CadastroTests
+    ' Presses the toolbar button whose Tag is given, as a click on the form's toolbar does.
+    Private Sub Botao(ByVal tela As Form, ByVal tag As String)
+        Dim barra = CType(Campo(tela, "_ToolBar1"), ToolBar)
+        Dim botao = barra.Buttons.Cast(Of ToolBarButton)().First(Function(b) CStr(b.Tag) = tag)
+        Chamar(tela, "ToolBar1_ButtonClick_1", barra, New ToolBarButtonClickEventArgs(botao))
+    End Sub
+
+    ' Novo then Gravar stores the report under MAX(ID_Rel) + 1.
+    Public Sub Cadastro_Relatorio_grava_com_o_proximo_numero()
+        Iniciar()
+        Fechando(Sub()
+                     Dim tela As New Relatorios.Cadastro_Relatorio
+                     tela.Show()
+                     Botao(tela, "1")
+                     tela.txt_nome.Text = "Novo" : tela.txt_dpto.Text = "Teste" : tela.txt_sql.Text = "SELECT 1"
+                     Botao(tela, "2")
+                     tela.Close()
+                 End Sub)
+        Igual("4|Novo|Teste", Consulta("Relatorio.mdb", "select ID_Rel, Nome, Departamento from Rel_Mestra where ID_Rel > 3"))
+    End Sub
+
+    ' A new column and a new filter of report 2 take the next ID over all reports.
+    Public Sub Coluna_e_filtro_gravam_com_o_proximo_ID()
+        Iniciar()
+        Fechando(Sub()
+                     Dim coluna As New Relatorios.Cadastro_Coluna_Relatorio With {.Ncli = 2}
+                     coluna.Show()
+                     Botao(coluna, "1")
+                     coluna.txt_NumColuna.Text = "4" : coluna.txt_Nome.Text = "UF" : coluna.txt_Tamanho.Text = "2"
+                     coluna.chek_Contar.Checked = True
+                     Botao(coluna, "2")
+                     coluna.Close()
+                     Dim filtro As New Relatorios.Cadastro_Filtro_Relatorio With {.Ncli = 2}
+                     filtro.Show()
+                     Botao(filtro, "1")
+                     filtro.txt_Coluna.Text = "Clientes.Nome" : filtro.cbo_Formato.SelectedIndex = 1 : filtro.txt_Descricao.Text = "Nome:"
+                     Botao(filtro, "2")
+                     filtro.Close()
+                 End Sub)
+        Igual("10|2|4|UF|2|True", Consulta("Relatorio.mdb", "select ID_Coluna, Cod_Rel, Num_Coluna, Nome, Tamanho, Contar from Rel_Coluna where ID_Coluna > 9"))
+        Igual("6|2|Clientes.Nome|2|Nome:", Consulta("Relatorio.mdb", "select * from Rel_Filtro where ID_Filtro > 5"))
+    End Sub
+
+    ' Duplicar copies the master row, its columns and its filters under new numbers.
+    Public Sub Duplicar_copia_relatorio_colunas_e_filtros()
+        Iniciar()
+        Fechando(Sub() Call New Relatorios.Menu().duplicarRelatorio(3))
+        Igual("4|Vendas por Produto|Comercial", Consulta("Relatorio.mdb", "select ID_Rel, Nome, Departamento from Rel_Mestra where ID_Rel > 3"))
+        Igual("10|4|Produto|False;11|4|Total|True", Consulta("Relatorio.mdb", "select ID_Coluna, Cod_Rel, Nome, Total from Rel_Coluna where ID_Coluna > 9"))
+        Igual("6|4|Vendas.Data|3", Consulta("Relatorio.mdb", "select ID_Filtro, Cod_Rel, Coluna, Formato from Rel_Filtro where ID_Filtro > 5"))
+    End Sub
+
+    ' The Visualizar screens list the rows of the report they are given.
+    Public Sub Visualizar_lista_as_linhas_do_relatorio()
+        Iniciar()
+        Dim colunas As New Relatorios.Visualizar_Colunas_Relatorio With {.RegAtual = 2}
+        colunas.Show()
+        Igual(3, colunas.dgvColunasRel.Rows.Count)
+        Dim filtros As New Relatorios.Visualizar_Filtro_Relatorio With {.RegAtual = 1}
+        filtros.Show()
+        Igual(3, filtros.dgv_VisualizaFiltro.Rows.Count)
+        colunas.Close() : filtros.Close()
+    End Sub
+End Class
