@@ -210,7 +210,7 @@ Public Class Relatorio
             e.Graphics.DrawLine(Pincel, PosicaoInicialX, 60, PosicaoFinalX, 60)              'Desenha a linha horizontal inicial
             ' Logo.jpg must sit in the program folder; if FromFile throws, the catch shows the
             ' message and, with HasMorePages still False, the run ends on this page.
-            e.Graphics.DrawImage((Image.FromFile(Application.StartupPath + "\Logo.jpg")), 100, 68, 135, 55)
+            e.Graphics.DrawImage((Image.FromFile(IO.Path.Combine(Application.StartupPath, "Logo.jpg"))), 100, 68, 135, 55)
             e.Graphics.DrawString(Titulo, FonteTitulo, Brushes.Black, PosicaoInicialX + 260, 80, New StringFormat)    'Escreve o titulo
             e.Graphics.DrawLine(Pincel, PosicaoInicialX, 130, PosicaoFinalX, 130)            'Desenha a linha depois do cabecalho
 

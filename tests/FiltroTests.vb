@@ -54,4 +54,24 @@ Public Class FiltroTests
         filtro.btn_fechar.PerformClick()
         Igual("", Consulta("SIEM.mdb", "select numero from Relacao_relatorios"))
     End Sub
+
+    ' Visualizar draws the preview: the Valor column totals 215 and the Produto column counts 5 rows.
+    Public Sub Visualizar_soma_e_conta_as_colunas()
+        Dim filtro = AbrirFiltro(1)
+        Fechando(Sub() filtro.Button1.PerformClick())
+        Igual(215D, CType(Campo(filtro.rel, "Total"), Decimal())(3))
+        Igual(5L, CType(Campo(filtro.rel, "Conta"), Long())(2))
+    End Sub
+
+    ' Export writes the column names, then each row, to the chosen file.
+    Public Sub Exportar_grava_cabecalho_e_linhas()
+        Dim filtro = AbrirFiltro(2)
+        Dim arquivo = IO.Path.Combine(Pasta, "exportado.xlsx")
+        IO.File.Delete(arquivo)
+        Dim tabela As New DataTable
+        tabela.Columns.Add("Codigo") : tabela.Columns.Add("Nome")
+        tabela.Rows.Add("1", "Ana") : tabela.Rows.Add("2", "Bruno")
+        Fechando(Sub() Chamar(filtro, "ExportToExcel", tabela, arquivo))
+        Igual("Codigo" & vbTab & "Nome|1" & vbTab & "Ana|2" & vbTab & "Bruno", String.Join("|", IO.File.ReadAllLines(arquivo)))
+    End Sub
 End Class
