@@ -15,11 +15,13 @@ Module Ajuda
         Fechando(Sub() Relatorios.Inicio.Main())
     End Sub
 
-    ' Runs acao while a timer closes every dialog that it opens.
-    Sub Fechando(ByVal acao As Action)
+    ' Runs acao while a timer closes every dialog that it opens; gives back the forms it closed.
+    Function Fechando(ByVal acao As Action) As List(Of Form)
+        Dim fechados As New List(Of Form)
         Dim relogio As New Timer With {.Interval = 200}
         AddHandler relogio.Tick, Sub()
                                      For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                         fechados.Add(f)
                                          f.Close()
                                      Next
                                  End Sub
@@ -29,7 +31,8 @@ Module Ajuda
         Finally
             relogio.Stop()
         End Try
-    End Sub
+        Return fechados
+    End Function
 
     Function Campo(ByVal alvo As Object, ByVal nome As String) As Object
         Return alvo.GetType().GetField(nome, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(alvo)
