@@ -62,4 +62,21 @@ Public Class CadastroTests
         Igual(3, filtros.dgv_VisualizaFiltro.Rows.Count)
         colunas.Close() : filtros.Close()
     End Sub
+
+    ' Navigation stops at both ends, and Gravar on a shown report updates that row.
+    Public Sub Cadastro_Relatorio_navega_e_altera()
+        Iniciar()
+        Fechando(Sub()
+                     Dim tela As New Relatorios.Cadastro_Relatorio
+                     tela.Show()
+                     Botao(tela, "9") : Botao(tela, "8")
+                     Igual("3", tela.txt_cod.Text)
+                     Botao(tela, "6") : Botao(tela, "7") : Botao(tela, "8")
+                     Igual("2", tela.txt_cod.Text)
+                     tela.txt_nome.Text = "Clientes ativos"
+                     Botao(tela, "2")
+                     tela.Close()
+                 End Sub)
+        Igual("Vendas por Cliente;Clientes ativos;Vendas por Produto", Consulta("Relatorio.mdb", "select Nome from Rel_Mestra order by ID_Rel"))
+    End Sub
 End Class
