@@ -302,6 +302,7 @@ Partial Class Cadastro_Coluna_Relatorio
         '
         'cbo_Formato
         '
+        Me.cbo_Formato.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cbo_Formato.FormattingEnabled = True
         Me.cbo_Formato.Location = New System.Drawing.Point(155, 149)
         Me.cbo_Formato.Name = "cbo_Formato"

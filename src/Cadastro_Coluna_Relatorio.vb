@@ -146,7 +146,7 @@ Public Class Cadastro_Coluna_Relatorio
                 txt_CodColuna.Text = ""
                 txt_NumColuna.Text = ""
                 txt_Nome.Text = ""
-                cbo_Formato.SelectedItem = 0
+                cbo_Formato.SelectedIndex = 0
                 txt_Tamanho.Text = ""
                 chek_Acumular.Checked = False
                 chek_Agrupar.Checked = False
@@ -250,7 +250,7 @@ Public Class Cadastro_Coluna_Relatorio
                 ' show as empty instead of keeping the previous row's values.
                 txt_CodColuna.Text = ""
                 txt_NumColuna.Text = ""
-                cbo_Formato.SelectedItem = 0
+                cbo_Formato.SelectedIndex = 0
                 txt_Tamanho.Text = ""
                 chek_Acumular.Checked = CBool(False)
                 chek_Agrupar.Checked = CBool(False)

@@ -109,7 +109,7 @@ Public Class Cadastro_Filtro_Relatorio
                 Registro = Tabela.NewRow
                 txt_Filtro.Text = ""
                 txt_Coluna.Text = ""
-                cbo_Formato.SelectedItem = 0
+                cbo_Formato.SelectedIndex = 0
                 txt_Descricao.Text = ""
 
                 RegStatus = 1
@@ -172,7 +172,7 @@ Public Class Cadastro_Filtro_Relatorio
                 Registro = Tabela.Rows(CInt(RegAtu))
                 txt_Coluna.Text = ""
                 txt_Descricao.Text = ""
-                cbo_Formato.SelectedItem = 0
+                cbo_Formato.SelectedIndex = 0
                 txt_Filtro.Text = ""
 
                 ' A row without a numeric ID_Filtro leaves every control cleared.

@@ -20,26 +20,27 @@ Public Class CadastroTests
         Igual("4|Novo|Teste", Consulta("Relatorio.mdb", "select ID_Rel, Nome, Departamento from Rel_Mestra where ID_Rel > 3"))
     End Sub
 
-    ' A new column and a new filter of report 2 take the next ID over all reports.
+    ' A new column and a new filter of report 3 take the next ID over all reports; after Novo the
+    ' column keeps the first format (0, Texto), and the filter stores the format picked in its list.
     Public Sub Coluna_e_filtro_gravam_com_o_proximo_ID()
         Iniciar()
         Fechando(Sub()
-                     Dim coluna As New Relatorios.Cadastro_Coluna_Relatorio With {.Ncli = 2}
+                     Dim coluna As New Relatorios.Cadastro_Coluna_Relatorio With {.Ncli = 3}
                      coluna.Show()
                      Botao(coluna, "1")
-                     coluna.txt_NumColuna.Text = "4" : coluna.txt_Nome.Text = "UF" : coluna.txt_Tamanho.Text = "2"
-                     coluna.chek_Contar.Checked = True
+                     coluna.txt_NumColuna.Text = "3" : coluna.txt_Nome.Text = "Media" : coluna.txt_Tamanho.Text = "12"
+                     coluna.chek_Total.Checked = True
                      Botao(coluna, "2")
                      coluna.Close()
-                     Dim filtro As New Relatorios.Cadastro_Filtro_Relatorio With {.Ncli = 2}
+                     Dim filtro As New Relatorios.Cadastro_Filtro_Relatorio With {.Ncli = 3}
                      filtro.Show()
                      Botao(filtro, "1")
-                     filtro.txt_Coluna.Text = "Clientes.Nome" : filtro.cbo_Formato.SelectedIndex = 1 : filtro.txt_Descricao.Text = "Nome:"
+                     filtro.txt_Coluna.Text = "Vendas.Produto" : filtro.cbo_Formato.SelectedIndex = 1 : filtro.txt_Descricao.Text = "Produto:"
                      Botao(filtro, "2")
                      filtro.Close()
                  End Sub)
-        Igual("10|2|4|UF|2|True", Consulta("Relatorio.mdb", "select ID_Coluna, Cod_Rel, Num_Coluna, Nome, Tamanho, Contar from Rel_Coluna where ID_Coluna > 9"))
-        Igual("6|2|Clientes.Nome|2|Nome:", Consulta("Relatorio.mdb", "select * from Rel_Filtro where ID_Filtro > 5"))
+        Igual("10|3|3|Media|0|12|True", Consulta("Relatorio.mdb", "select ID_Coluna, Cod_Rel, Num_Coluna, Nome, Formato, Tamanho, Total from Rel_Coluna where ID_Coluna > 9"))
+        Igual("6|3|Vendas.Produto|2|Produto:", Consulta("Relatorio.mdb", "select * from Rel_Filtro where ID_Filtro > 5"))
     End Sub
 
     ' Duplicar copies the master row, its columns and its filters under new numbers.
