@@ -334,12 +334,21 @@ Public Class Cadastro_Coluna_Relatorio
             If RegStatus = 0 Then
                 Registro.BeginEdit()
                 RegStatus = 2
+                ' A blank or non-numeric code keeps the code of the row on display.
+                If Not IsNumeric(txt_CodColuna.Text) Then txt_CodColuna.Text = Registro("ID_Coluna").ToString
                 EnviaRegistro()
+                ' Status 2 is left only when a field did not convert: the row keeps its stored
+                ' values and nothing is sent.
+                If RegStatus = 2 Then
+                    Registro.CancelEdit()
+                    RegStatus = 0
+                    Exit Sub
+                End If
                 Registro.EndEdit()
             End If
 
-            ' Because the block above leaves RegStatus at 0, or at 2 when the code is not numeric,
-            ' only a pending new row reaches this branch.
+            ' Because the block above leaves RegStatus at 0, only a pending new row reaches this
+            ' branch.
             If RegStatus = 1 Then
 
                 ' A blank or non-numeric code gets the next number from Numera before the row is
@@ -351,6 +360,8 @@ Public Class Cadastro_Coluna_Relatorio
 
 
                 EnviaRegistro()
+                ' A field that did not convert leaves the status at 1, and the row is not added.
+                If RegStatus = 1 Then Exit Sub
                 ' devemos adicionar obrigatoriamente a uma coleção de Registros "Tabela"
                 Tabela.Rows.Add(Registro)
                 NumReg = Tabela.Rows.Count
@@ -365,15 +376,14 @@ Public Class Cadastro_Coluna_Relatorio
             ' modified or deleted row in Tabela.
             Adaptad.Update(Tabela)
 
-        Catch es As SqlClient.SqlException
+        Catch es As OleDbException
 
-            MsgBox(es.Message & " (" & es.Number & ").", MsgBoxStyle.Critical)
+            MsgBox(es.Message, MsgBoxStyle.Critical)
 
 
-            ' Number 2627 is SQL Server's duplicate-key error: the user is asked to save again and
-            ' Numera proposes a fresh code. Any other number discards the pending changes by
-            ' reloading.
-            If es.Number = 2627 Then
+            ' Jet's error 3022 is a duplicate key: the user is asked to save again and Numera
+            ' proposes a fresh code. Any other error discards the pending changes by reloading.
+            If es.Errors(0).SQLState = "3022" Then
                 MsgBox("Tente salvar novamente!")
                 Numera()
             Else
@@ -478,8 +488,8 @@ Public Class Cadastro_Coluna_Relatorio
         Try
 
 
-            ' Whatever the answer, the Finally block reloads the table, so afterwards the form
-            ' shows the first record again.
+            ' Unless a new row is still pending (answer No), the Finally block reloads the table,
+            ' so afterwards the form shows the first record again.
             If MsgBox("Deseja realmente excluir este registro?", MsgBoxStyle.YesNo, "Excluir") = vbYes Then
                 If RegStatus = 0 Then
                     ' Delete only marks the row; Update removes it from the database and from
@@ -517,7 +527,7 @@ Public Class Cadastro_Coluna_Relatorio
 
         Finally
 
-            Carrega()
+            If RegStatus <> 1 Then Carrega()
         End Try
 
 

@@ -218,6 +218,8 @@ Public Class Cadastro_Filtro_Relatorio
             If RegStatus = 0 Then
                 Registro.BeginEdit()
                 RegStatus = 2
+                ' A blank or non-numeric code keeps the code of the row on display.
+                If IsNumeric(txt_Filtro.Text) = False Then txt_Filtro.Text = Registro.Item("ID_Filtro").ToString
                 EnviaRegistro()
                 Registro.EndEdit()
             End If
@@ -238,12 +240,12 @@ Public Class Cadastro_Filtro_Relatorio
             ' Update sends every pending change in Tabela, not just the current row, using insert,
             ' update and delete commands the builder generates from Adaptad's select.
             Adaptad.Update(Tabela)
-        Catch exc As SqlClient.SqlException
-            MsgBox(exc.Message & " (" & exc.Number & ").", MsgBoxStyle.Critical)
-            ' For error number 2627 a fresh code goes into txt_Filtro; since RegStatus is already
+        Catch exc As OleDbException
+            MsgBox(exc.Message, MsgBoxStyle.Critical)
+            ' For Jet's duplicate-key error 3022 a fresh code goes into txt_Filtro; since RegStatus is already
             ' 0, the next Salvar takes the existing-row branch and writes that code onto the row
             ' still in Tabela.
-            If exc.Number = 2627 Then
+            If exc.Errors(0).SQLState = "3022" Then
                 MsgBox("Tente salvar novamente!")
                 Numera()
             Else
@@ -342,9 +344,9 @@ Public Class Cadastro_Filtro_Relatorio
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & ex.Source, MsgBoxStyle.Critical)
         Finally
-            ' Runs even when the user answers No, so every call reloads the table and returns to
-            ' the first record.
-            Carrega()
+            ' Runs even when the user answers No, so the table is reloaded and the first record
+            ' shown, except that a pending new row the user chose to keep stays on screen.
+            If RegStatus <> 1 Then Carrega()
         End Try
     End Sub
 

@@ -193,6 +193,8 @@ Public Class Cadastro_Relatorio
             If RegStatus = 0 Then
                 Registro.BeginEdit()
                 RegStatus = 2
+                ' A blank or non-numeric code keeps the code of the row on display.
+                If Not IsNumeric(txt_cod.Text) Then txt_cod.Text = Registro.Item("ID_Rel").ToString
                 EnviaRegistro()
                 Registro.EndEdit()
             End If
@@ -218,10 +220,10 @@ Public Class Cadastro_Relatorio
             Dim Cb As New System.Data.OleDb.OleDbCommandBuilder(Adaptad)
 
             Adaptad.Update(Tabela)
-        Catch SqlExc As SqlClient.SqlException
-            MsgBox(SqlExc.Message & " (" & SqlExc.Number & ").", MsgBoxStyle.Critical)
+        Catch SqlExc As System.Data.OleDb.OleDbException
+            MsgBox(SqlExc.Message, MsgBoxStyle.Critical)
             'Tratar número de Tabela INDEX em BD
-            If SqlExc.Number = 2627 Then
+            If SqlExc.Errors(0).SQLState = "3022" Then
                 MsgBox("Tente salvar novamente!")
                 Call Numera()
             Else
@@ -274,8 +276,8 @@ Public Class Cadastro_Relatorio
     End Sub
 
     ''' <summary>
-    ''' Finally always calls Carrega, so the table is reloaded in every branch, including when the
-    ''' user answers No.
+    ''' Finally calls Carrega, so the table is reloaded in every branch, including when the user
+    ''' answers No, unless a pending new row is kept.
     ''' </summary>
     Private Sub ExcluiR()
         Try
@@ -311,7 +313,7 @@ Public Class Cadastro_Relatorio
         Catch ex As Exception
             MsgBox(ex.Message & vbNewLine & ex.Source, MsgBoxStyle.Critical)
         Finally
-            Call Carrega()
+            If RegStatus <> 1 Then Call Carrega()
         End Try
     End Sub
 

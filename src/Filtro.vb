@@ -168,8 +168,8 @@ Public Class Filtro
         Try
             MontaSQL()
             rel.Abrir()
-        Catch ex As SqlException
-            MsgBox(ex.Message + " (" & ex.Number & ").")
+        Catch ex As OleDbException
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -213,18 +213,19 @@ Public Class Filtro
         Try
             MontaSQL()
             rel.EmitirPDF(Me.chkPrinterPDF.Checked)
-        Catch ex As SqlException
-            MsgBox(ex.Message + " (" & ex.Number & ").")
+        Catch ex As OleDbException
+            MsgBox(ex.Message)
         End Try
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim culturaAnterior As CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         System.Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("en-US")
 
         Try
             MontaSQL()
-        Catch ex As SqlException
-            MsgBox(ex.Message + " (" & ex.Number & ").")
+        Catch ex As OleDbException
+            MsgBox(ex.Message)
         End Try
 
         Dim dt As New DataTable
@@ -244,6 +245,9 @@ Public Class Filtro
             Conexao3 = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & _
                                          "Data Source='" & Application.StartupPath & "\SIEM.mdb';Jet OLEDB:Database Password='<DB_PASSWORD>';")
             Comando3 = New OleDbCommand((Trim(SQLRel)), Conexao3)
+            For Each Valor As Object In rel.Parametros
+                Comando3.Parameters.AddWithValue("?", Valor)
+            Next
             Adaptad3 = New OleDbDataAdapter(Comando3)
             Adaptad3.Fill(dt)
 
@@ -259,6 +263,7 @@ Public Class Filtro
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+        System.Threading.Thread.CurrentThread.CurrentCulture = culturaAnterior
     End Sub
 
     Private Sub ExportToExcel(ByVal dtTemp As DataTable, ByVal filepath As String)
@@ -382,11 +387,11 @@ Public Class Filtro
                     Dim part2 As String = ""
                     part1 = SQLRel.Substring(0, CortarSql - 1)
                     part2 = SQLRel.Substring(CortarSql)
-                    SQLRel = part1 & " Where " & a & " " & part2
+                    SQLRel = part1 & If(SQLRel.Contains(" WHERE "), " And ", " Where ") & a & " " & part2
 
                 Else
 
-                    SQLRel = SQLRel & " Where " & a
+                    SQLRel = SQLRel & If(SQLRel.Contains(" WHERE "), " And ", " Where ") & a
 
                 End If
 
@@ -416,6 +421,7 @@ Public Class Filtro
         Dim PosY2 As Integer = 1
         Dim DT3 As DataTable
         DT3 = Dados3.Tables.Item(0)
+        rel.Parametros.Clear()
         For Each Reg3 As DataRow In DT3.Rows
             Dim Coluna As String = ""
             Coluna = Reg3.Item("Coluna") 'linha do banco
@@ -424,7 +430,9 @@ Public Class Filtro
                     If Texto.Length > 0 Then
                         Texto &= " and "
                     End If
-                    Texto = Texto & "(((" & Coluna & ") >= " & TextBoxA(PosY2).Text & ") and ((" & Coluna & ") <= " & TextBoxB(PosY2).Text & "))"
+                    Texto = Texto & "(((" & Coluna & ") >= ?) and ((" & Coluna & ") <= ?))"
+                    rel.Parametros.Add(TextBoxA(PosY2).Text)
+                    rel.Parametros.Add(TextBoxB(PosY2).Text)
                 End If
             End If
             If Reg3.Item("Formato") = "2" Then
@@ -439,8 +447,9 @@ Public Class Filtro
                 If CheckBox(PosY2).Checked = True Then
                     Dim dataInicial As Date = Today
                     Dim dataFinal As Date = Today
-                    Date.TryParse(MaskEdBoxA(PosY2).Text, dataInicial)
-                    Date.TryParse(MaskEdBoxB(PosY2).Text, dataFinal)
+                    ' The boxes hold day-first dates; one that does not parse keeps today.
+                    If Not Date.TryParseExact(MaskEdBoxA(PosY2).Text, "dd/MM/yyyy", CultureInfo.InvariantCulture, DateTimeStyles.None, dataInicial) Then dataInicial = Today
+                    If Not Date.TryParseExact(MaskEdBoxB(PosY2).Text, "dd/MM/yyyy", CultureInfo.InvariantCulture, DateTimeStyles.None, dataFinal) Then dataFinal = Today
                     If Texto.Length > 0 Then
                         Texto &= " and "
                     End If

@@ -50,8 +50,8 @@ Module Inicio
             Comando2.ExecuteNonQuery()
 
             ' ExecuteScalar keeps only the first column of the first row, so with several rows in
-            ' Cd_Empresa only one tax ID is read.
-            cnpjRecuperado = Comando2.ExecuteScalar()
+            ' Cd_Empresa only one tax ID is read; a null tax ID is read as an empty string.
+            cnpjRecuperado = Convert.ToString(Comando2.ExecuteScalar())
 
 
             Conexao = New OleDb.OleDbConnection(Serv.Trim)
@@ -97,14 +97,13 @@ Module Inicio
     ''' <summary>
     ''' Walks the text one character at a time with 1-based Mid, copying it with each comma turned
     ''' into a dot, then trims. For example " 1.234,56 " becomes "1.234.56", since dots are left
-    ''' alone. Texto starts unset, so an empty input makes Trim throw, the catch shows the error box
-    ''' and the function returns Nothing.
+    ''' alone. An empty input gives an empty string.
     ''' </summary>
     Public Function CVP(ByVal Origem As String) As String
         Try
             Dim Cont As Integer
             Dim Tamanho As Integer
-            Dim Texto As String
+            Dim Texto As String = ""
 
             Tamanho = Len(Origem)
             For Cont = 1 To Tamanho

@@ -40,6 +40,7 @@ Public Class Relatorio
     ''' </summary>
     Private TotalColunas As Integer = 0                          'Inicia o total de colunas
     Public SQL As String = Nothing                               'Declara a variavel SQL
+    Public Parametros As New List(Of Object)                     'Valores dos "?" do SQL, em ordem
     ''' <summary>
     ''' A VB array declared with 30 has 31 slots, indexes 0 to 30.
     ''' </summary>
@@ -117,10 +118,9 @@ Public Class Relatorio
             If printPDF Then
 
                 For Each _printerName As [String] In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-                    ' IndexOf > 0 needs "PDF" after the first character: "Writer PDF" gives 7 and
-                    ' is taken, while a name starting with "PDF" gives 0 and is passed over. When
-                    ' several match, the last one listed wins.
-                    If _printerName.IndexOf("PDF") > 0 Then
+                    ' Any name holding "PDF", in any case, is taken. When several match, the last
+                    ' one listed wins.
+                    If _printerName.ToUpper.IndexOf("PDF") >= 0 Then
                         _setedPrinterName = _printerName
                     End If
                 Next
@@ -149,6 +149,9 @@ Public Class Relatorio
                     Documento.PrinterSettings = PrintDialogBox.PrinterSettings
                     Documento.Print()
                     Documento.Dispose()
+                Else
+                    ' Cancelled: nothing is printed and no success message is shown.
+                    Exit Sub
                 End If
             End If
 
@@ -162,18 +165,21 @@ Public Class Relatorio
 #Region "DOCUMENTO BEGIN PRINT"
     ''' <summary>
     ''' Runs at the start of every preview or print run, before the first PrintPage, so the page
-    ''' number, row cursor, grand totals and counts start from zero and Tabela is reloaded from SQL.
+    ''' number, row cursor, group, totals and counts start from zero and Tabela is reloaded from SQL.
     ''' </summary>
     Private Sub Documento_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
         Try
             'Variavel inicia zerada
             PaginaAtual = 0
             LinhaAtual = 0
+            GrupoAtual = ""
             Dim Cont As Integer = 0
             While Cont <= 29
                 'Zera as variaveis que vao ter as colunas com numero
                 Total(Cont) = 0
                 Conta(Cont) = 0
+                TotalGrupo(Cont) = 0
+                ContaGrupo(Cont) = 0
                 Cont += 1
             End While
             ConectaBanco()                                                       'Conecta no banco de dados
@@ -318,7 +324,8 @@ Public Class Relatorio
                             Dim Graf As String
                             ' "Standard" formats the cell with two decimals and group separators,
                             ' and the result is converted back to Decimal.
-                            Dim ConvCampo As Decimal = Format(Campo(LinhaAtual, Cont), "Standard")
+                            ' A null cell counts as 0.
+                            Dim ConvCampo As Decimal = If(Campo(LinhaAtual, Cont) = "", 0, Format(Campo(LinhaAtual, Cont), "Standard"))
                             ' Acumular shows a running figure: Total(Cont) still holds only the
                             ' earlier rows because it is updated after drawing. So a column that
                             ' also totals, with values 10, 20 and 5, shows 10.00, 30.00 and 35.00.
@@ -334,17 +341,17 @@ Public Class Relatorio
                             Dim Graf As String
                             ' CDate reads the cell's text in the current culture, so the date must
                             ' round-trip through Campo's string form.
-                            Graf = Format(CDate(Trim(Campo(LinhaAtual, Cont))), "dd/MM/yyyy")
+                            Graf = If(Campo(LinhaAtual, Cont) = "", "", Format(CDate(Trim(Campo(LinhaAtual, Cont))), "dd/MM/yyyy"))
                             e.Graphics.DrawString(Mid(Trim(Graf), 1, Colunas(Cont).Tamanho), FonteLinhaStand, Brushes.Black, (PosicaoInicialX + ColunaX), Largura, New StringFormat)
                         ElseIf Colunas(Cont).Formato = 3 Then
                             'Se a coluna for de data
                             Dim Graf As String
-                            Graf = Format(CDate(Trim(Campo(LinhaAtual, Cont))), "dd/MM/yy")
+                            Graf = If(Campo(LinhaAtual, Cont) = "", "", Format(CDate(Trim(Campo(LinhaAtual, Cont))), "dd/MM/yy"))
                             e.Graphics.DrawString(Mid(Trim(Graf), 1, Colunas(Cont).Tamanho), FonteLinhaStand, Brushes.Black, (PosicaoInicialX + ColunaX), Largura, New StringFormat)
                         ElseIf Colunas(Cont).Formato = 4 Then
                             'Se a coluna for Decimal
                             Dim Graf As String
-                            Dim ConvCampo As Decimal = Format(Campo(LinhaAtual, Cont), "Standard")
+                            Dim ConvCampo As Decimal = If(Campo(LinhaAtual, Cont) = "", 0, Format(Campo(LinhaAtual, Cont), "Standard"))
                             If Colunas(Cont).Acumular Then
                                 Graf = Mid(Trim(Format(ConvCampo + Total(Cont), "###,###,###,###,##0")), 1, Colunas(Cont).Tamanho)
                             Else
@@ -365,8 +372,8 @@ Public Class Relatorio
 
                         'Somatorio
                         If Colunas(Cont).Total Then
-                            Total(Cont) = Total(Cont) + CDec(Campo(LinhaAtual, Cont))
-                            TotalGrupo(Cont) += CDec(Campo(LinhaAtual, Cont))
+                            Total(Cont) = Total(Cont) + CDec(If(Campo(LinhaAtual, Cont) = "", 0, Campo(LinhaAtual, Cont)))
+                            TotalGrupo(Cont) += CDec(If(Campo(LinhaAtual, Cont) = "", 0, Campo(LinhaAtual, Cont)))
 
                         End If
 
@@ -467,6 +474,9 @@ Public Class Relatorio
             Con = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source='" & Application.StartupPath & "\SIEM.mdb';" & _
                     String.Concat("Jet OLEDB:Database Password='<DB_PASSWORD>';"))
             Com = New OleDbCommand(Trim(SQL), Con)
+            For Each Valor As Object In Parametros
+                Com.Parameters.AddWithValue("?", Valor)
+            Next
             Adp = New OleDbDataAdapter(Com)
             ' Fill opens and closes the connection by itself. If it throws, the catch shows the
             ' message and Tabela, LinhaTotal and TotalColunas keep their earlier values.

@@ -39,8 +39,8 @@ Public Class Visualizar_Colunas_Relatorio
             dgvColunasRel.Columns(9).Width = 50
             dgvColunasRel.Columns(10).Width = 60
             dgvColunasRel.Focus()
-        Catch ex As System.Data.SqlClient.SqlException
-            MsgBox(ex.Message & " (" & ex.Number & ").")
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
 

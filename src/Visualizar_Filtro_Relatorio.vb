@@ -31,8 +31,8 @@ Public Class Visualizar_Filtro_Relatorio
             dgv_VisualizaFiltro.Columns(2).Width = 150
             dgv_VisualizaFiltro.Columns(3).Width = 80
             dgv_VisualizaFiltro.Columns(4).Width = 250
-        Catch ex As System.Data.SqlClient.SqlException
-            MsgBox(ex.Message & " (" & ex.Number & ").")
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class

@@ -25,8 +25,8 @@ Public Class Visualizar_Relatorio
             dgvVisualizar.Columns(3).Width = 220
             dgvVisualizar.Columns(4).Width = 220
             dgvVisualizar.Focus()
-        Catch ex As System.Data.SqlClient.SqlException
-            MsgBox(ex.Message & " (" & ex.Number & ").")
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
 

@@ -18,9 +18,17 @@ Namespace Global.System.Data.OleDb
 
     Public Class OleDbException
         Inherits Exception
+        Public ReadOnly Errors As New List(Of OleDbError)
+        ' A key that is already taken comes back under Jet's number for it, 3022.
         Public Sub New(ByVal message As String, ByVal inner As Exception)
             MyBase.New(message, inner)
+            Dim sqlite = TryCast(inner, SqliteException)
+            Errors.Add(New OleDbError With {.SQLState = If(sqlite IsNot Nothing AndAlso sqlite.ErrorCode = SQLiteErrorCode.Constraint, "3022", "")})
         End Sub
+    End Class
+
+    Public Class OleDbError
+        Public SQLState As String
     End Class
 
     Public Class OleDbConnection

@@ -15,12 +15,14 @@ Module Ajuda
         Fechando(Sub() Relatorios.Inicio.Main())
     End Sub
 
-    ' Runs acao while a timer closes every dialog that it opens; gives back the forms it closed.
+    ' Runs acao while a timer closes every dialog (modal form) that it opens; gives back the forms
+    ' it closed.
     Function Fechando(ByVal acao As Action) As List(Of Form)
         Dim fechados As New List(Of Form)
         Dim relogio As New Timer With {.Interval = 200}
         AddHandler relogio.Tick, Sub()
                                      For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                         If Not f.Modal Then Continue For
                                          fechados.Add(f)
                                          f.Close()
                                      Next

@@ -43,6 +43,56 @@ Public Class CadastroTests
         Igual("6|3|Vendas.Produto|2|Produto:", Consulta("Relatorio.mdb", "select * from Rel_Filtro where ID_Filtro > 5"))
     End Sub
 
+    ' Column screen: a code already taken is renumbered on the next Gravar, a Tamanho that does not
+    ' convert adds nothing until it is mended, an emptied code keeps the row's own, and declining
+    ' Excluir keeps a pending new row.
+    Public Sub Coluna_recupera_erros_ao_gravar()
+        Iniciar()
+        Fechando(Sub()
+                     Dim coluna As New Relatorios.Cadastro_Coluna_Relatorio With {.Ncli = 3}
+                     coluna.Show()
+                     Botao(coluna, "1")
+                     coluna.txt_CodColuna.Text = "1" : coluna.txt_Nome.Text = "Media" : coluna.txt_Tamanho.Text = "12"
+                     Botao(coluna, "2") : Botao(coluna, "2")
+                     Botao(coluna, "1")
+                     coluna.txt_Nome.Text = "Maximo" : coluna.txt_Tamanho.Text = "doze"
+                     Botao(coluna, "2")
+                     coluna.txt_Tamanho.Text = "5"
+                     Botao(coluna, "2")
+                     Botao(coluna, "6")
+                     coluna.txt_CodColuna.Text = "" : coluna.txt_Nome.Text = "Item"
+                     Botao(coluna, "2")
+                     Botao(coluna, "1")
+                     coluna.txt_Nome.Text = "Pendente"
+                     Botao(coluna, "15")
+                     Igual("Pendente", coluna.txt_Nome.Text)
+                     coluna.Close()
+                 End Sub)
+        Igual("8|Item|20;9|Total|14;10|Media|12;11|Maximo|5", Consulta("Relatorio.mdb", "select ID_Coluna, Nome, Tamanho from Rel_Coluna where Cod_Rel = 3"))
+    End Sub
+
+    ' Filter screen: a code already taken is renumbered, an emptied code keeps the row's own, and
+    ' declining Excluir keeps a pending new row.
+    Public Sub Filtro_recupera_erros_ao_gravar()
+        Iniciar()
+        Fechando(Sub()
+                     Dim filtro As New Relatorios.Cadastro_Filtro_Relatorio With {.Ncli = 3}
+                     filtro.Show()
+                     Botao(filtro, "1")
+                     filtro.txt_Filtro.Text = "1" : filtro.txt_Coluna.Text = "Vendas.Produto"
+                     Botao(filtro, "2") : Botao(filtro, "2")
+                     Botao(filtro, "6")
+                     filtro.txt_Filtro.Text = "" : filtro.txt_Descricao.Text = "Dia:"
+                     Botao(filtro, "2")
+                     Botao(filtro, "1")
+                     filtro.txt_Coluna.Text = "Pendente"
+                     Botao(filtro, "15")
+                     Igual("Pendente", filtro.txt_Coluna.Text)
+                     filtro.Close()
+                 End Sub)
+        Igual("5|Vendas.Data|Dia:;6|Vendas.Produto|", Consulta("Relatorio.mdb", "select ID_Filtro, Coluna, Descricao from Rel_Filtro where Cod_Rel = 3"))
+    End Sub
+
     ' Duplicar copies the master row, its columns and its filters under new numbers.
     Public Sub Duplicar_copia_relatorio_colunas_e_filtros()
         Iniciar()
@@ -62,6 +112,11 @@ Public Class CadastroTests
         filtros.Show()
         Igual(3, filtros.dgv_VisualizaFiltro.Rows.Count)
         colunas.Close() : filtros.Close()
+        ' A query that fails shows its message; the screens still open.
+        Consulta("Relatorio.mdb", "drop table Rel_Coluna; drop table Rel_Filtro; drop table Rel_Mestra")
+        Dim telas As New List(Of Form) From {New Relatorios.Visualizar_Colunas_Relatorio, New Relatorios.Visualizar_Filtro_Relatorio, New Relatorios.Visualizar_Relatorio}
+        Igual(3, Fechando(Sub() telas.ForEach(Sub(t) t.Show())).Count)
+        telas.ForEach(Sub(t) t.Close())
     End Sub
 
     ' Navigation stops at both ends, and Gravar on a shown report updates that row.
