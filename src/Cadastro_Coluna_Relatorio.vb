@@ -623,6 +623,7 @@ Public Class Cadastro_Coluna_Relatorio
                     ' below.
                     Dim localizar As New Visualizar_Colunas_Relatorio
                     localizar.ShowDialog()
+                    localizar.Dispose()
                 Case Is = 4
 
                 Case Is = 5
@@ -678,5 +679,6 @@ Public Class Cadastro_Coluna_Relatorio
         localizar.RegAtual = RegAtual
 
         localizar.ShowDialog()
+        localizar.Dispose()
     End Sub
 End Class

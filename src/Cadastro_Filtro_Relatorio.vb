@@ -497,6 +497,7 @@ Public Class Cadastro_Filtro_Relatorio
             .RegAtual = cod
             ' ShowDialog blocks this form until the view is closed.
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 End Class

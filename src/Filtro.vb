@@ -343,6 +343,8 @@ Public Class Filtro
 
         If NomeRel.Length = 0 Or SQLRel.Length = 0 Then
             MsgBox("Relatorio invalido!")
+            ' The report is not run on an earlier report's SQL.
+            rel.SQL = ""
             Exit Function
         End If
 

@@ -62,6 +62,7 @@ Public Class Relatorio
     Private TotalGrupo(30) As Decimal                            'Variável de total de grupo
     Private ContaGrupo(30) As Long                              'Variavel de total do contador da coluna
     Public Cabecalho As Boolean                                 'Declara que tem cabecalho
+    Private Falhou As Boolean                                   'Erro ao ler ou desenhar nesta emissão
     ''' <summary>
     ''' Only indexes 0 to 4 are drawn by PrintPage.
     ''' </summary>
@@ -156,7 +157,7 @@ Public Class Relatorio
             End If
 
 
-            MessageBox.Show("Emitido com sucesso")
+            If Not Falhou Then MessageBox.Show("Emitido com sucesso")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -173,6 +174,7 @@ Public Class Relatorio
             PaginaAtual = 0
             LinhaAtual = 0
             GrupoAtual = ""
+            Falhou = False
             Dim Cont As Integer = 0
             While Cont <= 29
                 'Zera as variaveis que vao ter as colunas com numero
@@ -183,6 +185,7 @@ Public Class Relatorio
                 Cont += 1
             End While
             ConectaBanco()                                                       'Conecta no banco de dados
+            e.Cancel = Falhou                                                    'Sem dados, nada é impresso
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -216,7 +219,9 @@ Public Class Relatorio
             e.Graphics.DrawLine(Pincel, PosicaoInicialX, 60, PosicaoFinalX, 60)              'Desenha a linha horizontal inicial
             ' Logo.jpg must sit in the program folder; if FromFile throws, the catch shows the
             ' message and, with HasMorePages still False, the run ends on this page.
-            e.Graphics.DrawImage((Image.FromFile(IO.Path.Combine(Application.StartupPath, "Logo.jpg"))), 100, 68, 135, 55)
+            Using Logo As Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Logo.jpg"))
+                e.Graphics.DrawImage(Logo, 100, 68, 135, 55)
+            End Using
             e.Graphics.DrawString(Titulo, FonteTitulo, Brushes.Black, PosicaoInicialX + 260, 80, New StringFormat)    'Escreve o titulo
             e.Graphics.DrawLine(Pincel, PosicaoInicialX, 130, PosicaoFinalX, 130)            'Desenha a linha depois do cabecalho
 
@@ -445,8 +450,10 @@ Public Class Relatorio
                     PosicaoX += Colunas(Cont1).Tamanho * 8
                 Next
             End If
+            FonteTitulo.Dispose() : FonteLinhaStand.Dispose() : FonteLinhaNeg.Dispose() : FonteCabecalho.Dispose() : FonteRodape.Dispose() : Pincel.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
+            Falhou = True
         End Try
     End Sub
 #End Region
@@ -479,7 +486,8 @@ Public Class Relatorio
             Next
             Adp = New OleDbDataAdapter(Com)
             ' Fill opens and closes the connection by itself. If it throws, the catch shows the
-            ' message and Tabela, LinhaTotal and TotalColunas keep their earlier values.
+            ' message and marks the run as failed, and no row of an earlier run is printed.
+            LinhaTotal = -1 : TotalColunas = 0
             Adp.Fill(Cam)
             Tabela = Nothing
             Tabela = Cam.Tables(0)
@@ -493,8 +501,10 @@ Public Class Relatorio
 
         Catch sqlex As SqlException
             MsgBox(sqlex.Message)
+            Falhou = True
         Catch ex As Exception
             MsgBox(ex.Message)
+            Falhou = True
         End Try
     End Sub
 #End Region

@@ -131,7 +131,9 @@ Public Class Relatorio2
             '
             ' Escreve o Titulo
             '
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\Logo.jpg"), 100, 68, 135, 55)
+            Using Logo As Image = Image.FromFile(Application.StartupPath & "\Logo.jpg")
+                e.Graphics.DrawImage(Logo, 100, 68, 135, 55)
+            End Using
             e.Graphics.DrawString(Titulo, FontTitulo, Brushes.Black, X1 + 260, 80, New StringFormat())
 
             '
@@ -175,9 +177,10 @@ Public Class Relatorio2
                     Col = 0
                     Dim TamanhoLinha As Long = 0
                     For Col = 0 To TotalColunas - 1
-                        ComecoCol = Y1 + Colunas(Col).Topo
+                        ' Each row of the page sits one report line below the one before.
+                        ComecoCol = Y1 + Colunas(Col).Topo + Contador * FontRel.GetHeight(e.Graphics)
                         If Colunas(Col).Titulo Then
-                            e.Graphics.DrawString(Mid(Trim(Colunas(Col).Nome), 1, 18), FontTopCol, Brushes.Black, X1, Y1 + Colunas(Col).Topo, New StringFormat())
+                            e.Graphics.DrawString(Mid(Trim(Colunas(Col).Nome), 1, 18), FontTopCol, Brushes.Black, X1, ComecoCol, New StringFormat())
                         End If
                         ' Altura 40 with 12.5-unit lines gives 3.2 - 1 = 2.2, so 2 lines; any
                         ' positive Altura under two line heights gives 0.
@@ -231,6 +234,7 @@ Public Class Relatorio2
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+        FontTitulo.Dispose() : FontRel.Dispose() : FontCab.Dispose() : FontTopCol.Dispose() : CaneteTracoPreto.Dispose()
     End Sub
 
     Private Sub Documento_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
@@ -260,8 +264,9 @@ Public Class Relatorio2
             Comando = New OleDbCommand(Trim(SQL), Conn)
             Dados = New OleDbDataAdapter(Comando)
 
-            ' If Fill throws, the message is shown and Tabela, LinhaTotal and TotalColunas
-            ' keep their previous values.
+            ' If Fill throws, the message is shown and no row or column of an earlier run is
+            ' printed.
+            LinhaTotal = -1 : TotalColunas = 0
             Call Dados.Fill(Tabel)
 
             Tabela = Nothing
