@@ -332,6 +332,8 @@ Public Class Filtro
 
             Comando3 = New OleDbCommand("Select * from Rel_Mestra where ID_Rel = " & Me.codRel, Inicio.Conexao)
             Adaptad3 = New OleDbDataAdapter(Comando3)
+            ' Emptied first, so row 0 is the report as it is stored now.
+            Dados.Clear()
             Adaptad3.Fill(Dados)
             DT = Dados.Tables.Item(0)
             Reg = DT.Rows.Item(0)

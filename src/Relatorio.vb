@@ -185,7 +185,6 @@ Public Class Relatorio
                 Cont += 1
             End While
             ConectaBanco()                                                       'Conecta no banco de dados
-            e.Cancel = Falhou                                                    'Sem dados, nada é impresso
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

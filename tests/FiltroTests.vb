@@ -8,7 +8,8 @@ Public Class FiltroTests
 
     ' Each Formato builds its condition (the range through parameters, the dates day-first), the
     ' WHERE goes before ORDER, and the report fills its table. Export gives back the culture it
-    ' changes; a stored WHERE gets the filter joined with And.
+    ' changes; a report changed since the last run is read anew, and its stored WHERE gets the
+    ' filter joined with And.
     Public Sub Filtros_marcados_montam_o_WHERE_e_o_relatorio_le_as_linhas()
         Dim filtro = AbrirFiltro(1)
         Dim marcas = CType(Campo(filtro, "CheckBox"), CheckBox())
@@ -41,6 +42,7 @@ Public Class FiltroTests
               String.Join(";", tabela.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "|" & r(2))))
         filtro.Close()
         filtro = AbrirFiltro(2)
+        Chamar(filtro, "MontaSQL")
         Consulta("Relatorio.mdb", "update Rel_Mestra set SQLA = 'SELECT Clientes.Nome FROM Clientes WHERE Clientes.Codigo > 1 ORDER BY Clientes.Nome' where ID_Rel = 2")
         CType(Campo(filtro, "CheckBox"), CheckBox())(1).Checked = True
         CType(Campo(filtro, "TextBoxA"), TextBox())(1).Text = "Curitiba"
