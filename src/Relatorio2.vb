@@ -253,7 +253,7 @@ Public Class Relatorio2
             Dim Dados As OleDbDataAdapter = New OleDbDataAdapter
             Dim Tabel As DataSet = New DataSet
 
-            If (Conn.State = 1) Then
+            If (Conn.State = ConnectionState.Open) Then
                 Conn.Close()
             End If
 

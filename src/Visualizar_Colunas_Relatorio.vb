@@ -14,7 +14,7 @@ Public Class Visualizar_Colunas_Relatorio
 
     Private Sub Visualizar_Colunas_Relatorio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            If Inicio.Conexao.State = 1 Then
+            If Inicio.Conexao.State = ConnectionState.Open Then
                 Inicio.Conexao.Close()
             End If
 

@@ -15,7 +15,7 @@ Public Class Visualizar_Filtro_Relatorio
         Try
             ' The connection is not reopened here because the adapter's Fill opens a closed
             ' connection and closes it again afterward.
-            If Inicio.Conexao.State = 1 Then
+            If Inicio.Conexao.State = ConnectionState.Open Then
                 Inicio.Conexao.Close()
             End If
 

@@ -8,7 +8,7 @@ Public Class Visualizar_Relatorio
 
     Private Sub Visualizar_Relatorio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            If Inicio.Conexao.State = 1 Then
+            If Inicio.Conexao.State = ConnectionState.Open Then
                 Inicio.Conexao.Close()
             End If
 
