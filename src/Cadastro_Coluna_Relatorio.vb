@@ -596,7 +596,7 @@ Public Class Cadastro_Coluna_Relatorio
     ''' <summary>
     ''' Enter moves focus forward and Escape moves it back, by sending Tab and Shift+Tab keystrokes.
     ''' </summary>
-    Private Sub Cadastro_Relatorio_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub Cadastro_Coluna_Relatorio_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 SendKeys.Send("{tab}")

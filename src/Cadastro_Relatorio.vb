@@ -420,7 +420,7 @@ Public Class Cadastro_Relatorio
     End Sub
 #End Region
 
-    Private Sub btn_VisualizaColunas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_CadastraColunas.Click
+    Private Sub btn_CadastraColunas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_CadastraColunas.Click
         Dim F_colunas As New Cadastro_Coluna_Relatorio
         ' Hands the shown code to the column form as text, so an unsaved blank record passes an
         ' empty string.

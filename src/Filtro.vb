@@ -184,7 +184,7 @@ Public Class Filtro
         End If
     End Sub
 
-    Private Sub btn_sair_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_fechar.Click
+    Private Sub btn_fechar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_fechar.Click
         If Me.ckbxFavorito.Checked = True Then
             If Inicio.Conexao2.State = ConnectionState.Closed Then
                 Inicio.Conexao2.Open()
@@ -209,7 +209,7 @@ Public Class Filtro
         Me.Close()
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Emitir.Click
+    Private Sub Emitir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Emitir.Click
         Try
             MontaSQL()
             rel.EmitirPDF(Me.chkPrinterPDF.Checked)

@@ -265,7 +265,7 @@ Public TOrigem As Long
     ''' column and filter insert use max_Rel_Mestra as the copy's ID or Cod_Rel.
     ''' </summary>
     Public Sub duplicarRelatorio(ByVal codigo As Integer)
-        recupera_Max_Rel_Mestar()
+        recupera_Max_Rel_Mestra()
         recuperaDadosRel_Mestra(codigo)
         insereRel_Mestra()
         recuperaDadosRel_Coluna(codigo)
@@ -379,7 +379,7 @@ Public TOrigem As Long
 #Region "Rotinas de manutençao"
 
 
-    Private Sub recupera_Max_Rel_Mestar()
+    Private Sub recupera_Max_Rel_Mestra()
         ' Libra a Conexão associada a aplicação...
         If Conexao.State = ConnectionState.Closed Then
             Conexao.Open()

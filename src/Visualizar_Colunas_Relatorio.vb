@@ -8,7 +8,7 @@ Public Class Visualizar_Colunas_Relatorio
     Dim adaptad As System.Data.OleDb.OleDbDataAdapter
     Public RegAtual As Integer
 
-    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvColunasRel.CellContentClick
+    Private Sub dgvColunasRel_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvColunasRel.CellContentClick
 
     End Sub
 
