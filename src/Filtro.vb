@@ -21,7 +21,7 @@ Public Class Filtro
     Public Comando As OleDbCommand = New OleDbCommand
     Public Adaptad As OleDbDataAdapter = New OleDbDataAdapter
 
-    Public a As String = ""
+    Public CondicaoFiltro As String = ""
     Public CortarSql As Integer
 
     Private Comando2 As OleDbCommand = New OleDbCommand
@@ -244,7 +244,7 @@ Public Class Filtro
 
             Conexao3 = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & _
                                          "Data Source='" & Application.StartupPath & "\SIEM.mdb';Jet OLEDB:Database Password='<DB_PASSWORD>';")
-            Comando3 = New OleDbCommand((Trim(SQLRel)), Conexao3)
+            Comando3 = New OleDbCommand(Trim(SQLRel), Conexao3)
             For Each Valor As Object In rel.Parametros
                 Comando3.Parameters.AddWithValue("?", Valor)
             Next
@@ -375,9 +375,9 @@ Public Class Filtro
                 i = i + 1
             Next Reg3
 
-            a = MontaFiltro()
+            CondicaoFiltro = MontaFiltro()
 
-            If a.Length > 0 Then
+            If CondicaoFiltro.Length > 0 Then
 
                 Me.CortarSql = 0
 
@@ -391,11 +391,11 @@ Public Class Filtro
                     Dim part2 As String = ""
                     part1 = SQLRel.Substring(0, CortarSql - 1)
                     part2 = SQLRel.Substring(CortarSql)
-                    SQLRel = part1 & If(SQLRel.Contains(" WHERE "), " And ", " Where ") & a & " " & part2
+                    SQLRel = part1 & If(SQLRel.Contains(" WHERE "), " And ", " Where ") & CondicaoFiltro & " " & part2
 
                 Else
 
-                    SQLRel = SQLRel & If(SQLRel.Contains(" WHERE "), " And ", " Where ") & a
+                    SQLRel = SQLRel & If(SQLRel.Contains(" WHERE "), " And ", " Where ") & CondicaoFiltro
 
                 End If
 

@@ -35,9 +35,9 @@ Module Inicio
             Dim Adaptador As New OleDbDataAdapter
             Dim Tabela As New DataTable
 
-            Serv = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source='" & Application.StartupPath.ToString & "\Relatorio.mdb'"
+            Serv = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source='" & Application.StartupPath & "\Relatorio.mdb'"
 
-            Serv2 = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source='" & Application.StartupPath.ToString & "\SIEM.mdb'; Persist Security Info=True;Jet OLEDB:Database Password=<DB_PASSWORD>"
+            Serv2 = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source='" & Application.StartupPath & "\SIEM.mdb'; Persist Security Info=True;Jet OLEDB:Database Password=<DB_PASSWORD>"
 
 
             Conexao2 = New OleDb.OleDbConnection(Serv2.Trim)

@@ -219,8 +219,7 @@ Public TOrigem As Long
             If Conexao.State = ConnectionState.Closed Then
                 Conexao.Open()
             End If
-            Dim cmdlbl As New System.Data.OleDb.OleDbCommand
-            cmdlbl = New System.Data.OleDb.OleDbCommand("Select Informacao from Rel_Mestra where ID_Rel = " & CStr(i), Conexao)
+            Dim cmdlbl As New System.Data.OleDb.OleDbCommand("Select Informacao from Rel_Mestra where ID_Rel = " & CStr(i), Conexao)
             resultado = ""
             ' The report's description heads the label; the column and filter lists follow on
             ' their own lines.
@@ -287,7 +286,6 @@ Public TOrigem As Long
         ' current list.
         atualizaFavoritos()
 
-        ComandoFiltro = New OleDbCommand
         If CheckBox1.Checked Then
             ' In favourites mode only reports whose Favorito flag is true are listed; the ordering
             ' by Departamento groups the grid by department.
@@ -404,7 +402,6 @@ Public TOrigem As Long
             Conexao.Open()
         End If
 
-        Comando = New System.Data.OleDb.OleDbCommand
 
         ' Reads the source report's name, department, SQLA and information into the rec_ fields
         ' for insereRel_Mestra.
@@ -481,7 +478,6 @@ Public TOrigem As Long
         If Conexao.State = ConnectionState.Closed Then
             Conexao.Open()
         End If
-        Comando = New System.Data.OleDb.OleDbCommand
         ' Reads every column of the source report; each row is copied at once inside the loop.
         Comando = New OleDbCommand("SELECT Rel_Coluna.Cod_Rel, Rel_Coluna.Num_Coluna, Rel_Coluna.Nome, Rel_Coluna.Formato, Rel_Coluna.Tamanho, Rel_Coluna.Total, Rel_Coluna.Acumular, Rel_Coluna.Agrupar, Rel_Coluna.Contar, Rel_Coluna.Percentual FROM Rel_Coluna WHERE (((Rel_Coluna.Cod_Rel)=" & codigo & "));", Conexao)
         Adaptad = New OleDbDataAdapter(Comando)
@@ -574,7 +570,6 @@ Public TOrigem As Long
         If Conexao.State = ConnectionState.Closed Then
             Conexao.Open()
         End If
-        Comando = New System.Data.OleDb.OleDbCommand
         ' Grouping on all four fields merges identical filter rows of the source, so two filters
         ' with the same column, format and description produce a single copy.
         Comando = New OleDbCommand("SELECT Rel_Filtro.Cod_Rel, Rel_Filtro.Coluna, Rel_Filtro.Formato, Rel_Filtro.Descricao FROM Rel_Filtro GROUP BY Rel_Filtro.Cod_Rel, Rel_Filtro.Coluna, Rel_Filtro.Formato, Rel_Filtro.Descricao HAVING (((Rel_Filtro.Cod_Rel)=" & codigo & "));", Conexao)

@@ -163,8 +163,6 @@ Public Class Relatorio2
 
             QtdLinhas = 0
             TamanhoTotal = 0
-            QtdLinhas = 0
-            TamanhoTotal = 0
 
             '
             ' Carrega linhas do relatório 
